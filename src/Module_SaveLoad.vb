@@ -1,7 +1,7 @@
 Module Module_SaveLoad
 
     ' used to ensure EN-US standard for INI
-    Friend GCI As Globalization.CultureInfo
+    Friend GCI As Globalization.CultureInfo = Globalization.CultureInfo.GetCultureInfo("en-US")
 
     ' switch used to protect event calls during funciton
     Friend EventsAreEnabled As Boolean

@@ -54,6 +54,17 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub ComputeCoeffsWritesDotsWhateverTheCulture()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            ComputeCoeffsFitsThePoints()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub InterpolateTabulatesFromToByStep()
         WithForm(Sub(f)
                      f.Button1.PerformClick()
