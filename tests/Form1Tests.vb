@@ -90,6 +90,20 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub ShowCurveHandsTheEquationToTheBrowser()
+        Dim handed As String = IO.Path.Combine(IO.Path.GetTempPath(), "LanraNia_browser.txt")
+        IO.File.Delete(handed)
+        Environment.SetEnvironmentVariable("CHROME_STAND_IN_FILE", handed)
+        WithForm(Sub(f) f.Button3.PerformClick())
+        ' The browser runs on its own: wait up to ten seconds for what it was handed.
+        For i As Integer = 1 To 100
+            If IO.File.Exists(handed) AndAlso New IO.FileInfo(handed).Length > 0 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal("? y = 346 -3.6 * x^1 -3.04 * x^2", IO.File.ReadAllText(handed).Trim())
+    End Sub
+
+    <Fact>
     Public Sub CtrlASelectsAllTheText()
         WithForm(Sub(f)
                      f.Button1.PerformClick()
