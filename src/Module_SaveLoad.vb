@@ -205,9 +205,10 @@ Module Module_SaveLoad
     ' = MULTILINES
     ' =================================================================================================
     Private Function MultilineToString(ByVal s As String) As String
-        ' Line breaks become %M so each value stays on one line, because loading reads line by
-        ' line. A literal %M typed by the user comes back as a line break.
-        Return s.Replace(Chr(13) & Chr(10), "%M")
+        ' Line breaks, CR LF or the bare LF that Enter types under Mono, become %M so each value
+        ' stays on one line, because loading reads line by line. A literal %M typed by the user
+        ' comes back as a line break.
+        Return s.Replace(Chr(13) & Chr(10), "%M").Replace(Chr(10), "%M")
     End Function
     Private Function StringToMultiline(ByVal s As String) As String
         Return s.Replace("%M", Chr(13) & Chr(10))

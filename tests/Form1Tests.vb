@@ -122,7 +122,9 @@ Public Class Form1Tests
     <Fact>
     Public Sub ClosingSavesTheFieldsAndTheNextStartLoadsThem()
         WithForm(Sub(f)
-                     f.txt_Data.Text = "1 2" & vbCrLf & "3 4"
+                     ' Enter typed in a box under Mono gives a bare line feed.
+                     f.txt_Data.Text = "1 2" & vbLf & "3 4"
+                     f.txt_Coeffs.Text = "+1" & vbCrLf & "-2"
                      f.txt_FROM.Text = "7"
                      f.Left = 40
                      f.Top = 30
@@ -130,6 +132,7 @@ Public Class Form1Tests
         Assert.Contains("FROM=                  7", IO.File.ReadAllLines(IniFile))
         WithForm(Sub(f)
                      Assert.Equal("1 2" & vbCrLf & "3 4", f.txt_Data.Text)
+                     Assert.Equal("+1" & vbCrLf & "-2", f.txt_Coeffs.Text)
                      Assert.Equal("7", f.txt_FROM.Text)
                      Assert.Equal(40, f.Left)
                      Assert.Equal(30, f.Top)
