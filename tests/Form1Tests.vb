@@ -31,16 +31,16 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub StartShowsForm1WithTheTitle()
-        Dim shown As Form = Nothing
         Dim title As String = Nothing
         Dim isDefaultInstance As Boolean
-        Later(Sub()
-                  shown = Application.OpenForms(0)
-                  title = shown.Text
-                  isDefaultInstance = shown Is Global.LanraNia.My.Forms.Form1
-                  shown.Close()
-              End Sub)
-        Global.LanraNia.My.MyApplication.Main(New String() {})
+        Using Later(Sub()
+                        Dim shown As Form = Application.OpenForms(0)
+                        title = shown.Text
+                        isDefaultInstance = shown Is Global.LanraNia.My.Forms.Form1
+                        shown.Close()
+                    End Sub)
+            Global.LanraNia.My.MyApplication.Main(New String() {})
+        End Using
         Assert.True(isDefaultInstance)
         Assert.Equal("LanraNia - V1.0", title)
     End Sub
@@ -176,13 +176,13 @@ Public Class Form1Tests
                      f.txt_Data.Text = "1 2" & vbCrLf & "1 3"
                      Dim caption As String = Nothing
                      ' The message box is modal: a timer in its loop reads and closes it.
-                     Dim closer = Later(Sub()
-                                            Dim box As Form = Application.OpenForms(Application.OpenForms.Count - 1)
-                                            caption = box.Text
-                                            box.Close()
-                                        End Sub)
-                     f.Button1.PerformClick()
-                     closer.Dispose()
+                     Using Later(Sub()
+                                     Dim box As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+                                     caption = box.Text
+                                     box.Close()
+                                 End Sub)
+                         f.Button1.PerformClick()
+                     End Using
                      Assert.Equal("Message from LanraNia", caption)
                  End Sub)
     End Sub
