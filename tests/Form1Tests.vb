@@ -108,11 +108,11 @@ Public Class Form1Tests
         WithForm(Sub(f)
                      f.Button1.PerformClick()
                      f.Button2.PerformClick()
+                     ' Xvfb has no window manager to make the form active for SendKeys, so the key
+                     ' is raised on each box itself.
+                     Dim onKeyDown = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                      For Each box As TextBox In {f.txt_Data, f.txt_Coeffs, f.txt_Interpolations}
                          box.Select(0, 0)
-                         ' Xvfb has no window manager to make the form active for SendKeys, so the key
-                         ' is raised on the box itself.
-                         Dim onKeyDown = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                          onKeyDown.Invoke(box, {New KeyEventArgs(Keys.Control Or Keys.A)})
                          Assert.Equal(box.Text, box.SelectedText)
                      Next
