@@ -24,6 +24,7 @@ Module Module_SaveLoad
     End Sub
     Private SB As Rectangle
     Private Sub GetMaxScreenBounds()
+        SB = Rectangle.Empty
         For Each s As Screen In Screen.AllScreens
             ' This is the bounding box of all working areas, so gaps between monitors of different
             ' sizes count as on screen.
@@ -161,14 +162,14 @@ Module Module_SaveLoad
     '   LOAD INI
     ' =======================================================================================================
     Friend Sub Load_INI()
-        ' A bad line or an unreadable file skips that statement only, and the window is still
-        ' limited at the end.
+        ' A bad line skips that statement only, a file that cannot be opened is not read, and the
+        ' window is still limited at the end.
         On Error Resume Next
 
         Dim INIfile As String = Application.StartupPath & "\" & AssemblyName() & "_INI.txt"
         If My.Computer.FileSystem.FileExists(INIfile) Then
             Dim inTXT As IO.StreamReader = IO.File.OpenText(INIfile)
-            While inTXT.EndOfStream = False
+            While inTXT IsNot Nothing AndAlso inTXT.EndOfStream = False
                 Dim l As String = inTXT.ReadLine
 
                 ' Header lines, separator lines and unknown names match no case and are skipped.

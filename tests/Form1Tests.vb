@@ -137,6 +137,15 @@ Public Class Form1Tests
                      Assert.Equal(40, f.Left)
                      Assert.Equal(30, f.Top)
                  End Sub)
+        ' A file that cannot be opened leaves the designer's values. The start runs on a thread of
+        ' its own, so that a hang fails the test instead of stopping the run.
+        Dim from As String = Nothing
+        Using IO.File.Open(IniFile, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None)
+            Dim start As New Threading.Thread(Sub() WithForm(Sub(f) from = f.txt_FROM.Text)) With {.IsBackground = True}
+            start.Start()
+            Assert.True(start.Join(10000), "The start hangs.")
+        End Using
+        Assert.Equal("0", from)
     End Sub
 
     <Fact>
