@@ -219,7 +219,9 @@ Public Class Form1
         Dim v1 As Double = ReadDouble(txt_TO)
         Dim vStep As Double = ReadDouble(txt_STEP)
         ' Values come from repeated addition, so the last one may land just past v1 and be
-        ' dropped. A negative step counts down from v0 to v1.
+        ' dropped. A negative step counts down from v0 to v1; a zero step never gets there and
+        ' gives no rows.
+        If vStep = 0 Then Return
         For v As Double = v0 To v1 Step vStep
             Dim yv As Double = Polinomial(v, Coeffs)
             txt_Interpolations.Text &= v.ToString("0.0", Module_SaveLoad.GCI).PadRight(8) & yv.ToString("0.0", Module_SaveLoad.GCI) & vbCrLf

@@ -78,7 +78,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub NegativeStepCountsDown()
+    Public Sub NegativeStepCountsDownAndZeroStepGivesNoRows()
         WithForm(Sub(f)
                      f.Button1.PerformClick()
                      f.txt_FROM.Text = "10"
@@ -86,6 +86,17 @@ Public Class Form1Tests
                      f.txt_STEP.Text = "-5"
                      f.Button2.PerformClick()
                      Assert.Equal("10.0    6.0" & vbCrLf & "5.0     252.0" & vbCrLf & "0.0     346.0" & vbCrLf & vbCrLf, f.txt_Interpolations.Text)
+                     ' A zero step never reaches TO: a table past a hundred rows fails the test instead of
+                     ' hanging it.
+                     f.txt_TO.Text = "10"
+                     f.txt_STEP.Text = "0"
+                     Dim rows As Integer
+                     AddHandler f.txt_Interpolations.TextChanged, Sub()
+                                                                      rows += 1
+                                                                      If rows > 100 Then Throw New TimeoutException("STEP 0 never ends.")
+                                                                  End Sub
+                     f.Button2.PerformClick()
+                     Assert.Equal("", f.txt_Interpolations.Text)
                  End Sub)
     End Sub
 
