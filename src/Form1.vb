@@ -166,9 +166,10 @@ Public Class Form1
             End If
             holder = matrix(row, row)
             ' This happens when no row below has a non-zero entry in this column, for example when
-            ' there are fewer distinct X values than degree + 1.
+            ' there are fewer distinct X values than degree + 1, and then no coefficients are returned.
             If holder = 0 Then
                 MessageBox.Show("There is no unique solution for these points.", "Message from LanraNia", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Return New Double() {}
             End If
             ' normalize the row by its pivot item
             For col = row To colUBound
@@ -231,7 +232,8 @@ Public Class Form1
     ' SHOW CURVE WITH GOOGLE  ---------------------------------------------------------------------------------------------
     Private Sub ShowCurveWithGoogle()
         Dim eq As String = "y = "
-        ' Coeffs must hold at least one item here.
+        ' Coeffs is empty until a compute finds a solution, and then there is no equation.
+        If Coeffs.Length = 0 Then Return
         eq &= Coeffs(0).ToString("0.######;-0.######", Module_SaveLoad.GCI) & " "
         For i As Integer = 1 To Coeffs.Length - 1
             ' The sign is always written, so the terms join into one expression, for example "346

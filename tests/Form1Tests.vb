@@ -181,6 +181,10 @@ Public Class Form1Tests
     <Fact>
     Public Sub ADegreeOutside0To9LeavesTheEarlierCoeffs()
         WithForm(Sub(f)
+                     ' Show curve with no coeffs yet has no equation to hand on.
+                     f.txt_Degree.Text = "10"
+                     f.Button3.PerformClick()
+                     f.txt_Degree.Text = "2"
                      f.Button1.PerformClick()
                      For Each degree In {"10", "-1"}
                          f.txt_Degree.Text = degree
@@ -204,6 +208,7 @@ Public Class Form1Tests
                          f.Button1.PerformClick()
                      End Using
                      Assert.Equal("Message from LanraNia", caption)
+                     Assert.Equal("", f.txt_Coeffs.Text)
                  End Sub)
     End Sub
 End Class
