@@ -190,11 +190,11 @@ Public Class Form1
             Next j
         Next row
         ' return array of coefficients
-        Dim returnThing(rowUBound) As Double
+        Dim solution(rowUBound) As Double
         For i As Integer = 0 To rowUBound
-            returnThing(i) = matrix(i, colUBound)
+            solution(i) = matrix(i, colUBound)
         Next i
-        Return returnThing
+        Return solution
     End Function
 
     Private Function Polinomial(ByVal X As Double, ByVal cf() As Double) As Double
