@@ -138,8 +138,7 @@ Public Class Form1
             Next j
         Next i
         ' matrix should now have the values necessary to solve the coefficients of polynomial
-        a = GaussianElimination(matrix)
-        Return a
+        Return GaussianElimination(matrix)
     End Function
     ' gaussian elimination algorithm
     Private Function GaussianElimination(ByVal matrix(,) As Double) As Double()
